@@ -1,7 +1,5 @@
 ' Stand-in for the BaseClasses library's table definitions: it reads the columns, the table name
 ' and the connection name from a table's definition XML.
-Imports System.Collections.Generic
-Imports System.Xml
 
 Namespace BaseClasses.Data
 

@@ -1,8 +1,5 @@
 ' Stand-in for the BaseClasses library's SQL Server adapter: it runs SQL on SQLite through
 ' Mono.Data.Sqlite, on the connection string that the host's configuration names.
-Imports System.Configuration
-Imports System.Data
-Imports Mono.Data.Sqlite
 
 Namespace BaseClasses.Data.SqlProvider
 

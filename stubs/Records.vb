@@ -1,8 +1,5 @@
 ' Stand-in for the BaseClasses library's records: a record keeps its values by column, and a
 ' primary key record is saved and found through its table.
-Imports System.Collections.Generic
-Imports System.Globalization
-Imports System.Linq
 
 Namespace BaseClasses.Data
 

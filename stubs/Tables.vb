@@ -1,10 +1,5 @@
 ' Stand-in for the BaseClasses library's tables: each call builds its SQL from the table's
 ' definition and runs it through the table's adapter, with values as parameters.
-Imports System.Collections
-Imports System.Collections.Generic
-Imports System.Data
-Imports System.Linq
-Imports BaseClasses.Data.SqlProvider
 
 Namespace BaseClasses.Data
 
