@@ -60,7 +60,7 @@ Namespace Business
         End Function
 
         Public Function GetID0FieldValue() As Integer
-            Return CType(Me.GetValue(TableUtils.ID0Column).ToInt32(), Integer)
+            Return Me.GetValue(TableUtils.ID0Column).ToInt32()
         End Function
 
 
@@ -73,7 +73,7 @@ Namespace Business
         End Function
 
         Public Function GetPARENT_IDFieldValue() As Integer
-            Return CType(Me.GetValue(TableUtils.PARENT_IDColumn).ToInt32(), Integer)
+            Return Me.GetValue(TableUtils.PARENT_IDColumn).ToInt32()
         End Function
 
         Public Sub SetPARENT_IDFieldValue(ByVal val As ColumnValue)
@@ -113,7 +113,7 @@ Namespace Business
         End Function
 
         Public Function GetCategoryFieldValue() As String
-            Return CType(Me.GetValue(TableUtils.CategoryColumn).ToString(), String)
+            Return Me.GetValue(TableUtils.CategoryColumn).ToString()
         End Function
 
         Public Sub SetCategoryFieldValue(ByVal val As ColumnValue)
@@ -133,7 +133,7 @@ Namespace Business
         End Function
 
         Public Function GetOwnerFieldValue() As String
-            Return CType(Me.GetValue(TableUtils.OwnerColumn).ToString(), String)
+            Return Me.GetValue(TableUtils.OwnerColumn).ToString()
         End Function
 
         Public Sub SetOwnerFieldValue(ByVal val As ColumnValue)
@@ -153,7 +153,7 @@ Namespace Business
         End Function
 
         Public Function GetCreatedFieldValue() As Date
-            Return CType(Me.GetValue(TableUtils.CreatedColumn).ToDateTime(), Date)
+            Return Me.GetValue(TableUtils.CreatedColumn).ToDateTime()
         End Function
 
         Public Sub SetCreatedFieldValue(ByVal val As ColumnValue)
@@ -181,7 +181,7 @@ Namespace Business
         End Function
 
         Public Function GetNoteFieldValue() As String
-            Return CType(Me.GetValue(TableUtils.NoteColumn).ToString(), String)
+            Return Me.GetValue(TableUtils.NoteColumn).ToString()
         End Function
 
         Public Sub SetNoteFieldValue(ByVal val As ColumnValue)
@@ -200,7 +200,7 @@ Namespace Business
 
         Public ReadOnly Property ID0 As Integer
             Get
-                Return CType(Me.GetValue(TableUtils.ID0Column).ToInt32(), Integer)
+                Return Me.GetValue(TableUtils.ID0Column).ToInt32()
             End Get
         End Property
 
@@ -210,7 +210,7 @@ Namespace Business
         ''' </summary>
         Public Property PARENT_ID As Integer
             Get
-                Return CType(Me.GetValue(TableUtils.PARENT_IDColumn).ToInt32(), Integer)
+                Return Me.GetValue(TableUtils.PARENT_IDColumn).ToInt32()
             End Get
             Set(ByVal val As Integer)
                 Me.SetValue(New ColumnValue(val), TableUtils.PARENT_IDColumn)
@@ -219,7 +219,7 @@ Namespace Business
 
         Public Property Category As String
             Get
-                Return CType(Me.GetValue(TableUtils.CategoryColumn).ToString(), String)
+                Return Me.GetValue(TableUtils.CategoryColumn).ToString()
             End Get
             Set(ByVal val As String)
                 Me.SetValue(New ColumnValue(val), TableUtils.CategoryColumn)
@@ -228,7 +228,7 @@ Namespace Business
 
         Public Property Owner As String
             Get
-                Return CType(Me.GetValue(TableUtils.OwnerColumn).ToString(), String)
+                Return Me.GetValue(TableUtils.OwnerColumn).ToString()
             End Get
             Set(ByVal val As String)
                 Me.SetValue(New ColumnValue(val), TableUtils.OwnerColumn)
@@ -237,7 +237,7 @@ Namespace Business
 
         Public Property Created As Date
             Get
-                Return CType(Me.GetValue(TableUtils.CreatedColumn).ToDateTime(), Date)
+                Return Me.GetValue(TableUtils.CreatedColumn).ToDateTime()
             End Get
             Set(ByVal val As Date)
                 Me.SetValue(New ColumnValue(val), TableUtils.CreatedColumn)
@@ -246,7 +246,7 @@ Namespace Business
 
         Public Property Note As String
             Get
-                Return CType(Me.GetValue(TableUtils.NoteColumn).ToString(), String)
+                Return Me.GetValue(TableUtils.NoteColumn).ToString()
             End Get
             Set(ByVal val As String)
                 Me.SetValue(New ColumnValue(val), TableUtils.NoteColumn)
