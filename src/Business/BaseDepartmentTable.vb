@@ -60,7 +60,7 @@ Public Class BaseDepartmentTable
 		RecordClassName = System.Reflection.Assembly.CreateQualifiedName("App_Code", "CyveNia.Business.DepartmentRecord")
 		ApplicationName = "App_Code"
 		DataAdapter = New CyveNia.Data.DepartmentSqlTable()
-		CType(DataAdapter, CyveNia.Data.DepartmentSqlTable).ConnectionName = ConnectionName
+		DataAdapter.ConnectionName = ConnectionName
 		TableDefinition.AdapterMetaData = DataAdapter.AdapterMetaData
 		
 	End Sub 
@@ -79,7 +79,7 @@ Public Class BaseDepartmentTable
 	''' </summary>
 	Public Shared ReadOnly Property DepartmentNoName() As String
 		Get
-			Return CType(DepartmentTable.Instance.TableDefinition.ColumnList(0), BaseColumn).UniqueName
+			Return DepartmentTable.Instance.TableDefinition.ColumnList(0).UniqueName
 		End Get
 	End Property
 	
@@ -91,7 +91,7 @@ Public Class BaseDepartmentTable
 		
 	Public Shared ReadOnly Property DepartmentNameName() As String
 		Get
-			Return CType(DepartmentTable.Instance.TableDefinition.ColumnList(1), BaseColumn).UniqueName
+			Return DepartmentTable.Instance.TableDefinition.ColumnList(1).UniqueName
 		End Get
 	End Property
 	
@@ -103,7 +103,7 @@ Public Class BaseDepartmentTable
 		
 	Public Shared ReadOnly Property ExplanationsName() As String
 		Get
-			Return CType(DepartmentTable.Instance.TableDefinition.ColumnList(2), BaseColumn).UniqueName
+			Return DepartmentTable.Instance.TableDefinition.ColumnList(2).UniqueName
 		End Get
 	End Property
 	
@@ -252,7 +252,7 @@ Public Class BaseDepartmentTable
 		 
 		' Builds the DataTable from records already loaded by GetRecords, so it carries the same
 		' filter and batch limit.
-		Return DepartmentTable.Instance.CreateDataTable(CType(recs, BaseRecord()), Nothing)
+		Return DepartmentTable.Instance.CreateDataTable(recs, Nothing)
 	
 	End Function
 	
@@ -263,7 +263,7 @@ Public Class BaseDepartmentTable
 		
 		Dim recs() As DepartmentRecord = GetRecords(where, orderBy)
 		 
-		Return DepartmentTable.Instance.CreateDataTable(CType(recs, BaseRecord()), Nothing)
+		Return DepartmentTable.Instance.CreateDataTable(recs, Nothing)
 	
 	End Function
 	
@@ -276,7 +276,7 @@ Public Class BaseDepartmentTable
 			
 		Dim recs() As DepartmentRecord = GetRecords(where, orderBy, pageIndex, pageSize)
 		 
-		Return DepartmentTable.Instance.CreateDataTable(CType(recs, BaseRecord()), Nothing)
+		Return DepartmentTable.Instance.CreateDataTable(recs, Nothing)
 	
 	End Function
 	
